@@ -586,4 +586,13 @@ L1:
             Return False
         End Try
     End Function
+    ''' <summary>
+    ''' Windows のファイル名に使えない文字 (\ / : * ? " &lt; &gt; |) を取り除いた文字列を返す。
+    ''' </summary>
+    Public Function Kinshi_Mozi_Check(ByVal Check_Str As String) As String
+        For Each Kinshi_Mozi As Char In "\/:*?""<>|"
+            Check_Str = Check_Str.Replace(Kinshi_Mozi, "")
+        Next
+        Return Check_Str
+    End Function
 End Module
