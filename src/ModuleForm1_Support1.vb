@@ -135,8 +135,8 @@ L1:
                         Return 2
                     Else
                         '末尾が\でないなら付加する
-                        If Not out_Path.EndsWith("\") Then
-                            out_Path = out_Path & "\"
+                        If Not out_Path.EndsWith(System.IO.Path.DirectorySeparatorChar) Then
+                            out_Path = out_Path & System.IO.Path.DirectorySeparatorChar
                         End If
                     End If
                     'ファイル名を取得する
