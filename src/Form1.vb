@@ -369,6 +369,7 @@ L_END:
 
             ' Only the item at SelectedIndex is removed, even when several items are selected.
             Me.lstHenkanFile.Items.RemoveAt(tmp_lstFileList_selectedIndex)
+            Me.Label10.Text = "現在のリスト・" & Me.lstHenkanFile.Items.Count.ToString & "個"
         End If
 
     End Sub

@@ -52,6 +52,7 @@ Public Class ListTests
         BoxAnswer = DialogResult.Yes
         F1.選択項目の削除ToolStripMenuItem.PerformClick()
         Assert.Equal({"a.png", "b9.png", "b10.png"}, items())
+        Assert.Equal("現在のリスト・3個", F1.Label10.Text)
 
         ' several selected items by the button
         F1.lstHenkanFile.SelectedIndices.Clear()
@@ -89,6 +90,9 @@ Public Class ListTests
         Dim key As New KeyPressEventArgs("?"c)
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F1.txtMatubiStr, {key})
         Assert.True(key.Handled)
+
+        Dim out As String = RunBatch(Picture("x.png", 4, 4, Function(x, y) Color.Red))
+        Assert.Equal({"x_abcd.png"}, Outputs(out))
     End Sub
 
 End Class
