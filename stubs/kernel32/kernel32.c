@@ -101,7 +101,7 @@ static int find_key(const char *buf, const char *app, const char *key, const cha
 int GetPrivateProfileString(char *app, char *key, char *def, char *ret, int size, char *file)
 {
     char *buf = read_all(file);
-    const char *vb = def ? def : "", *ve = vb + strlen(vb), *lb, *le, *se;
+    const char *vb, *ve, *lb, *le, *se;
     size_t n;
     if (buf == NULL || !find_key(buf, app, key, &vb, &ve, &lb, &le, &se)) {
         vb = def ? def : ""; ve = vb + strlen(vb);
