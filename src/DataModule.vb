@@ -119,9 +119,9 @@ Module DataModule
             Dim sz As String = "".PadRight(max_ini_length + r.Next(50))
             r = Nothing
             GetPrivateProfileString(ApName, KeyName, Defaults, sz, sz.Length, Filename)
-            ' The test is > 0, so a key stored with an empty value reads back as Defaults. For
-            ' example, an empty MatubiStr loads as "0".
-            If sz.IndexOf(Convert.ToChar(0)) > 0 Then
+            ' The test is >= 0, so a key stored with an empty value reads back as "". For
+            ' example, an empty MatubiStr loads as "", not as "0".
+            If sz.IndexOf(Convert.ToChar(0)) >= 0 Then
                 Return sz.Substring(0, sz.IndexOf(Convert.ToChar(0)))
             End If
         Catch ex As Exception
@@ -275,6 +275,7 @@ ErrorHandler:
         If System.IO.File.Exists(HelpPath) = True Then
             ' Opens the file with the program Windows associates with its type.
             Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(HelpPath)
+            If p IsNot Nothing Then p.Dispose()
         Else
             MessageBox.Show("残念ながら、" & Help_FilePath & "ファイルが、見つかりません。", Help_FilePath & "の喪失", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If

@@ -65,6 +65,7 @@ mp2:
                 ' On cancel the partly filled bm1 is returned, and the flag is left set.
                 If Gazou_Syori_Cancel_Flg = True Then
                     '処理をキャンセルされた
+                    bm2.Dispose()
                     Return bm1
                 End If
                 ' Lets the dialog handle the cancel click. This runs once per pixel.
@@ -108,6 +109,7 @@ mp4:
                 bm2.SetPixel(x, y, pixel_color_info)
                 If Gazou_Syori_Cancel_Flg = True Then
                     '処理をキャンセルされた
+                    bm2.Dispose()
                     Return bm1
                 End If
                 System.Windows.Forms.Application.DoEvents()
@@ -124,6 +126,9 @@ mp4:
         g1.DrawImage(bm2, New Rectangle(New Point(0, 0), bm2.Size), _
                      0, 0, bm2.Width, bm2.Height, GraphicsUnit.Pixel, _
                      ia)
+        g1.Dispose()
+        ia.Dispose()
+        bm2.Dispose()
         System.Windows.Forms.Application.DoEvents()
         Return bm1
     End Function

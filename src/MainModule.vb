@@ -53,7 +53,9 @@ Module MainModule
         'Mono化
         If Color_Henkan_Flg = 300 Then
 
-            Return Monotone_Image(Gazou_bm)
+            Gazou_Main_Syori = Monotone_Image(Gazou_bm)
+            Gazou_bm.Dispose()
+            Return Gazou_Main_Syori
 
         ElseIf Color_Henkan_Flg = 400 Then
 
@@ -80,6 +82,7 @@ Module MainModule
         ElseIf Color_Henkan_Flg = 408 Then
 
             ' Works from the original image rather than the copy and returns a new 64×64 bitmap.
+            Gazou_bm.Dispose()
             Return Gazou_Icon_Change(Syori_Gazou, ProgressBar_Flg)
 
         ElseIf Color_Henkan_Flg = 409 Then
@@ -90,12 +93,14 @@ Module MainModule
                 Color_Henkan_Flg = 501 Then
 
             Gazou_Main_Syori = Gazou_String_Convert(Syori_Gazou, ProgressBar_Flg)
+            Gazou_bm.Dispose()
             Return Gazou_Main_Syori
 
         ElseIf Color_Henkan_Flg = 502 OrElse _
                 Color_Henkan_Flg = 503 Then
 
             Gazou_Main_Syori = The_Matrix_Fu_Syori(Syori_Gazou, ProgressBar_Flg)
+            Gazou_bm.Dispose()
             Return Gazou_Main_Syori
 
         End If
@@ -499,11 +504,11 @@ Module MainModule
                         Color_Atai_Watasi()
                         pixel_color_b = (pixel_color_r +
                                    pixel_color_g + pixel_color_b) \ 3
-                        ' The integer division is positive only when red ≥ 255 − span_color, so
-                        ' the pixel becomes white or black on that red threshold. With span_color
-                        ' 55, red 200 gives white and red 199 gives black.
-                        pixel_color_r = If(pixel_color_r \
-                                                (255 - span_color) > 0,
+                        ' The pixel becomes white when red ≥ 255 − span_color and black otherwise.
+                        ' With span_color 55, red 200 gives white and red 199 gives black; with
+                        ' 255 every pixel is white.
+                        pixel_color_r = If(pixel_color_r >=
+                                                (255 - span_color),
                                                  255, 0)
                         pixel_color_g = pixel_color_r
                         pixel_color_b = pixel_color_r
@@ -571,7 +576,7 @@ Module MainModule
                 pnArray(actarget + 1) = pixel_color_g
                 pnArray(actarget + 0) = pixel_color_b
 
-                If Gazou_Syori_Cancel_Flg = True Then Return Gazou_bm
+                If Gazou_Syori_Cancel_Flg = True Then GoTo Gazou_Main_Syori_Unlock
 
                 ' Keeps the form responsive and lets a cancel request set Gazou_Syori_Cancel_Flg
                 ' while the loop runs.
@@ -589,7 +594,9 @@ Module MainModule
 
         Next
 
+Gazou_Main_Syori_Unlock:
         ' Must come before UnlockBits, otherwise the edits made in pnArray never reach the bitmap.
+        ' A cancel jumps here too, so the pixels done so far are kept.
         Runtime.InteropServices.Marshal.Copy(pnArray, 0, col, pnArray.Length)
         '後始末
         Gazou_bm.UnlockBits(img)
@@ -989,6 +996,8 @@ Gazou_Bokashi_Syori_Exit:
         ia.SetColorMatrix(cm)
         g.DrawImage(SourceImage, New Rectangle(New Point(), SourceImage.Size), _
                     0, 0, SourceImage.Width, SourceImage.Height, GraphicsUnit.Pixel, ia)
+        g.Dispose()
+        ia.Dispose()
         Application.DoEvents()
 
         Return TargetImage

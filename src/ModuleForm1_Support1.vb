@@ -9,9 +9,6 @@ Module ModuleForm1_Support1
         Dim AddCnt As Long
         AddCnt = AddFileName.Length - 1
 
-        'ウィンドウの再描画を止める
-        Form1.lstHenkanFile.BeginUpdate()
-
         ' Only a single dropped path is expanded as a folder, and only its top-level files are
         ' taken. With several paths, folders fail the File.Exists test below and are ignored.
         If AddFileName.Length = 1 Then
@@ -28,6 +25,9 @@ Module ModuleForm1_Support1
                 AddCnt = AddFileName.Length - 1
             End If
         End If
+
+        'ウィンドウの再描画を止める
+        Form1.lstHenkanFile.BeginUpdate()
 
         For i As Integer = 0 To AddCnt
             Dim AddFileName_Str As String = AddFileName(i)
@@ -90,15 +90,21 @@ L1:
                 ' Load mode 1 opens a read-sharing stream into a Bitmap. Mode 2 reads the stream
                 ' with embedded color management and image-data validation both off. Any other
                 ' value loads straight from the file.
-                If DataModule.SyoriHousiki_Flg = 1 Then
-                    fs = New System.IO.FileStream(strFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
-                    img = New System.Drawing.Bitmap(fs)
-                ElseIf DataModule.SyoriHousiki_Flg = 2 Then
-                    fs = System.IO.File.OpenRead(strFile)
-                    img = Image.FromStream(fs, False, False)
-                Else
-                    img = Image.FromFile(strFile)
-                End If
+                ' A file that cannot be read as an image closes its stream before the error goes on.
+                Try
+                    If DataModule.SyoriHousiki_Flg = 1 Then
+                        fs = New System.IO.FileStream(strFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
+                        img = New System.Drawing.Bitmap(fs)
+                    ElseIf DataModule.SyoriHousiki_Flg = 2 Then
+                        fs = System.IO.File.OpenRead(strFile)
+                        img = Image.FromStream(fs, False, False)
+                    Else
+                        img = Image.FromFile(strFile)
+                    End If
+                Catch
+                    If fs IsNot Nothing Then fs.Close()
+                    Throw
+                End Try
 
                 'ロジック処理
                 Dim imgOut As System.Drawing.Image '作成するイメージ用
@@ -114,7 +120,11 @@ L1:
 
                 ' Cancellation is only seen after a whole file has been processed. It returns 1
                 ' and leaves the later files untouched.
-                If Gazou_Syori_Cancel_Flg = True Then Return 1
+                If Gazou_Syori_Cancel_Flg = True Then
+                    img.Dispose()
+                    If imgOut IsNot Nothing Then imgOut.Dispose()
+                    Return 1
+                End If
 
                 If Not imgOut Is Nothing Then
 
@@ -132,6 +142,8 @@ L1:
                     If Not System.IO.Directory.Exists(out_Path) Then
                         '出力先フォルダなし。
                         MessageBox.Show("出力先フォルダ" & Environment.NewLine & out_Path & Environment.NewLine & "が、見つかりません。", "出力先フォルダの喪失", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        imgOut.Dispose()
+                        img.Dispose()
                         Return 2
                     Else
                         '末尾が\でないなら付加する
@@ -251,6 +263,7 @@ L1:
                             If Mono_Runtime_Flg = True Then
                                 Dim tmp_Bitmap As New Bitmap(imgOut)
                                 Direct_Bitmpa_File_Create(tmp_Bitmap, save_path)
+                                tmp_Bitmap.Dispose()
 
                             Else
                                 imgOut.Save(save_path, System.Drawing.Imaging.ImageFormat.Bmp)
@@ -263,6 +276,8 @@ L1:
                     img.Dispose()
                     img = Nothing
 
+                Else
+                    img.Dispose()
                 End If
             End If
             ' In text mode (500) the progress only updates when k is a multiple of 20, because

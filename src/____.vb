@@ -16,8 +16,8 @@ Module mod動作補助
     ''' <summary>
     ''' Recursively appends image files under FolderName to File_Folder_Files_Ary, which must
     ''' already be created. Skips the parent of the system folder, the parent of the application
-    ''' data folder, System Volume Information, $RECYCLE.BIN, and any folder marked System or
-    ''' Hidden.
+    ''' data folder, System Volume Information, $RECYCLE.BIN, any folder but a drive root marked
+    ''' System or Hidden, and any subfolder that cannot be read.
     ''' </summary>
     Public Sub Folder_Files_Check(ByVal FolderName As String, ByRef lbl As System.Windows.Forms.Label)
         'フォルダ内のファイル一覧を取得する
@@ -28,9 +28,9 @@ Module mod動作補助
                         Environment.SpecialFolder.System)).ToString()) < 0 AndAlso FolderName.IndexOf(System.IO.Directory.GetParent(Environment.GetFolderPath( _
                     Environment.SpecialFolder.ApplicationData)).ToString()) < 0 AndAlso FolderName.IndexOf("System Volume Information") < 0 AndAlso FolderName.IndexOf("$RECYCLE.BIN") < 0 Then
 
-                        'システム属性または隠し属性のフォルダは検索しない
+                        'システム属性または隠し属性のフォルダは検索しない (ドライブのルートは除く)
                         Dim val_dir As New System.IO.DirectoryInfo(FolderName)
-                        If ((val_dir.Attributes And System.IO.FileAttributes.System) = System.IO.FileAttributes.System OrElse (val_dir.Attributes And System.IO.FileAttributes.Hidden) = System.IO.FileAttributes.Hidden) Then
+                        If val_dir.Parent IsNot Nothing AndAlso ((val_dir.Attributes And System.IO.FileAttributes.System) = System.IO.FileAttributes.System OrElse (val_dir.Attributes And System.IO.FileAttributes.Hidden) = System.IO.FileAttributes.Hidden) Then
                             val_dir = Nothing
                             Return
                         End If
@@ -56,7 +56,11 @@ Module mod動作補助
                             If Folder_search_Stop_Flg = True Then Exit For
                         Next
                         For Each FolderName1 In System.IO.Directory.GetDirectories(FolderName)
-                            Call Folder_Files_Check(FolderName1, lbl)
+                            ' A subfolder that cannot be read is skipped; the search goes on.
+                            Try
+                                Call Folder_Files_Check(FolderName1, lbl)
+                            Catch ex As UnauthorizedAccessException
+                            End Try
                             If Folder_search_Stop_Flg = True Then Exit For
                         Next
                     End If

@@ -98,6 +98,14 @@ Public Class BatchTests
 
         F1.Button1.PerformClick()
         Assert.Equal({"p1_convert.png", "p2_convert.png", "p3_convert.png"}, Outputs(out))
+
+        ' a per-pixel method stopped after its first pixel returns that pixel done, unlocked
+        Gazou_Syori_Cancel_Flg = True
+        Using bm As New Bitmap(2, 1)
+            bm.SetPixel(0, 0, Color.Gray) : bm.SetPixel(1, 0, Color.Gray)
+            Dim r As Bitmap = Gazou_Main_Syori(bm, False)
+            Assert.Equal({Color.FromArgb(158, 98, 98).ToArgb(), Color.Gray.ToArgb()}, {r.GetPixel(0, 0).ToArgb(), r.GetPixel(1, 0).ToArgb()})
+        End Using
     End Sub
 
     <Fact>

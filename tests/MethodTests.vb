@@ -41,6 +41,9 @@ Public Class MethodTests
         ' an unknown code falls back to 100 and is rewritten
         Assert.Equal(Color.FromArgb(230, 70, 0), Convert1(999, Color.FromArgb(200, 100, 20)))
         Assert.Equal(100, Color_Henkan_Flg)
+        ' the threshold method at the top amount turns every pixel white
+        span_color = 255
+        Assert.Equal(Color.FromArgb(255, 255, 255), Convert1(402, Color.FromArgb(10, 0, 0)))
     End Sub
 
     <Fact>

@@ -11,6 +11,7 @@ Public Class StartTests
         Assert.StartsWith("画像・写真の色をいじるソフト ", F1.Text)
 
         F1.ListBox1.Value = 77
+        F1.txtMatubiStr.Text = ""
         F1.終了ToolStripMenuItem.PerformClick()
         Assert.Equal("77", GetIni("Data", "span_color", "", IniPath))
 
@@ -18,6 +19,9 @@ Public Class StartTests
         Restart()
         Assert.Equal(77, span_color)
         Assert.Equal(77D, F1.ListBox1.Value)
+        ' an emptied suffix stays empty, not the default "0"
+        Assert.Equal("", MatubiStr)
+        Assert.Equal("", F1.txtMatubiStr.Text)
     End Sub
 
     ''' <summary>The steps iniFile_Output_Load takes once a file is chosen.</summary>
