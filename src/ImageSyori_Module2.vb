@@ -1,7 +1,7 @@
 Option Explicit On
 Option Strict On
 
-Module IamgeSyori_Module2
+Module ImageSyori_Module2
 
 #Region "選択コードへ"
 

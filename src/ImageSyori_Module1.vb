@@ -1,7 +1,7 @@
 Imports System.Drawing.Imaging
 Imports System.IO
 
-Module IamgeSyori_Module1
+Module ImageSyori_Module1
 
     ''' <summary>
     ''' 文字・HTMLに変換したときの出力内容 (Gazou_Main_Syori_Sub が .txt / .html に書き出す)
