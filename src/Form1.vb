@@ -325,7 +325,7 @@ L_END:
 
         ' ListBox1 is a NumericUpDown whose range is set to 1 to 255 in Load.
         span_color = CInt(Me.ListBox1.Value)
-        Me.Label3.Text = ModuleForm1_Support1.Test3_Text_Str_Sub
+        Me.Label3.Text = ModuleForm1_Support1.Label3_Text_Str_Sub
         Call Thumbnail_Image_Defalt(False)
     End Sub
 #End Region

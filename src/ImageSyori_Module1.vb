@@ -25,7 +25,7 @@ Module ImageSyori_Module1
     ''' <summary>
     ''' bmp を 24 ビットの BMP ファイルとして path に書き出す (行は下から、4 バイト境界に詰める)。
     ''' </summary>
-    Public Sub Direct_Bitmpa_File_Create(ByVal bmp As Bitmap, ByVal path As String)
+    Public Sub Direct_Bitmap_File_Create(ByVal bmp As Bitmap, ByVal path As String)
         Dim Row_Size As Integer = (bmp.Width * 3 + 3) And Not 3
         Dim bmp_data As BitmapData = bmp.LockBits(New Rectangle(0, 0, bmp.Width, bmp.Height),
                                                   ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)

@@ -230,12 +230,12 @@ L1:
                                     CLng(Jpg_Quality_Flg))
                             enc_prm.Param(0) = Jpg_Quality
 
-                            Dim jgpEncdr As System.Drawing.Imaging.ImageCodecInfo
+                            Dim jpgEncdr As System.Drawing.Imaging.ImageCodecInfo
                             ' Without a JPEG encoder the image is still saved as JPEG, but at the
                             ' library's default quality.
-                            jgpEncdr = Get_Jpg_EncoderInfo()
-                            If jgpEncdr IsNot Nothing Then
-                                imgOut.Save(save_path, jgpEncdr, enc_prm)
+                            jpgEncdr = Get_Jpg_EncoderInfo()
+                            If jpgEncdr IsNot Nothing Then
+                                imgOut.Save(save_path, jpgEncdr, enc_prm)
                             Else
                                 imgOut.Save(save_path, System.Drawing.Imaging.ImageFormat.Jpeg)
                             End If
@@ -258,11 +258,11 @@ L1:
                             text_sw.WriteLine(Convert_Output_txt)
                             text_sw.Close()
                         Case Else
-                            ' Under Mono the BMP is written by Direct_Bitmpa_File_Create from a
+                            ' Under Mono the BMP is written by Direct_Bitmap_File_Create from a
                             ' Bitmap copy rather than by Image.Save.
                             If Mono_Runtime_Flg = True Then
                                 Dim tmp_Bitmap As New Bitmap(imgOut)
-                                Direct_Bitmpa_File_Create(tmp_Bitmap, save_path)
+                                Direct_Bitmap_File_Create(tmp_Bitmap, save_path)
                                 tmp_Bitmap.Dispose()
 
                             Else
@@ -316,7 +316,7 @@ L1:
             Form1.Label9.Text = "現在の画像変換方法設定" & Environment.NewLine & "・" & Color_Henkan_Flg_Str_Sub(Color_Henkan_Flg)
         End If
         'ListBox1表示コントロール
-        Form1.Label3.Text = Test3_Text_Str_Sub()
+        Form1.Label3.Text = Label3_Text_Str_Sub()
         ' Modes are grouped by hundreds digit; for example 305 \ 100 = 3 hides the amount control.
         ' In the 400 and 500 ranges the listed codes decide, and any other code shows it.
         If Color_Henkan_Flg \ 100 = 0 Or Color_Henkan_Flg \ 100 = 3 Then
@@ -349,7 +349,7 @@ L1:
                 span_color = 30
             End If
             .ListBox1.Value = span_color
-            .Label3.Text = Test3_Text_Str_Sub()
+            .Label3.Text = Label3_Text_Str_Sub()
             ListBox1_Visible_Control()
             .chkOutputPath.Checked = OutputPath_Flg
             .txtOutputPath.Enabled = Not OutputPath_Flg
@@ -434,7 +434,7 @@ L1:
     ''' color, so calling it changes the form. In modes 500 and 501 the value is the long-side size
     ''' of the output instead of an amount.
     ''' </summary>
-    Public Function Test3_Text_Str_Sub() As String
+    Public Function Label3_Text_Str_Sub() As String
         If Color_Henkan_Flg = 500 OrElse Color_Henkan_Flg = 501 Then
             'フラグによってlabel3を変更する
             Form1.PictureBox2.Visible = False

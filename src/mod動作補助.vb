@@ -47,8 +47,8 @@ Module mod動作補助
                         ' Lets the label repaint and the stop flag be set while the search runs.
                         System.Windows.Forms.Application.DoEvents()
                         For Each FileName In System.IO.Directory.GetFiles(FolderName)
-                            Dim fl_path As String = System.IO.Path.GetExtension(FileName).ToLower
-                            If fl_path = ".jpg" OrElse fl_path = ".png" OrElse fl_path = ".gif" OrElse fl_path = ".bmp" OrElse fl_path = ".jpeg" Then
+                            Dim fl_extension As String = System.IO.Path.GetExtension(FileName).ToLower
+                            If fl_extension = ".jpg" OrElse fl_extension = ".png" OrElse fl_extension = ".gif" OrElse fl_extension = ".bmp" OrElse fl_extension = ".jpeg" Then
                                 File_Folder_Files_Ary.Add(FileName)
                             End If
                             ' The stop flag is checked after every file and every subfolder, so a

@@ -143,7 +143,7 @@ Public Class MethodTests
     Public Sub DirectBitmapFileReadsBackPixelForPixel()
         Dim file As String = Path.Combine(Dir, "d.bmp")
         Using src As New Bitmap(Picture("d.png", 5, 3, Function(x, y) Color.FromArgb(x * 50, y * 100, 7)))
-            Direct_Bitmpa_File_Create(src, file)
+            Direct_Bitmap_File_Create(src, file)
             Using back As New Bitmap(file)
                 Assert.Equal(src.Size, back.Size)
                 For x As Integer = 0 To 4
