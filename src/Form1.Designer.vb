@@ -29,7 +29,7 @@ Partial Class Form1
         Me.Button2 = New System.Windows.Forms.Button()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
-        Me.ListBox1 = New System.Windows.Forms.NumericUpDown()
+        Me.nudSpanColor = New System.Windows.Forms.NumericUpDown()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
@@ -42,7 +42,7 @@ Partial Class Form1
         Me.Label6 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.TabPage3 = New System.Windows.Forms.TabPage()
-        Me.lstJpgQuality = New System.Windows.Forms.NumericUpDown()
+        Me.nudJpgQuality = New System.Windows.Forms.NumericUpDown()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.optChokusetsu = New System.Windows.Forms.RadioButton()
         Me.optNonImgCheck = New System.Windows.Forms.RadioButton()
@@ -96,10 +96,10 @@ Partial Class Form1
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabControl1.SuspendLayout()
         Me.TabPage1.SuspendLayout()
-        CType(Me.ListBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudSpanColor, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPage2.SuspendLayout()
         Me.TabPage3.SuspendLayout()
-        CType(Me.lstJpgQuality, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudJpgQuality, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox1.SuspendLayout()
         Me.TabPage4.SuspendLayout()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -154,7 +154,7 @@ Partial Class Form1
         '
         'TabPage1
         '
-        Me.TabPage1.Controls.Add(Me.ListBox1)
+        Me.TabPage1.Controls.Add(Me.nudSpanColor)
         Me.TabPage1.Controls.Add(Me.Label9)
         Me.TabPage1.Controls.Add(Me.Label3)
         Me.TabPage1.Controls.Add(Me.Button2)
@@ -166,14 +166,14 @@ Partial Class Form1
         Me.TabPage1.Text = "基本設定"
         Me.TabPage1.UseVisualStyleBackColor = True
         '
-        'ListBox1
+        'nudSpanColor
         '
-        Me.ListBox1.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.ListBox1.Location = New System.Drawing.Point(373, 52)
-        Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(65, 23)
-        Me.ListBox1.TabIndex = 9
-        Me.ListBox1.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.nudSpanColor.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.nudSpanColor.Location = New System.Drawing.Point(373, 52)
+        Me.nudSpanColor.Name = "nudSpanColor"
+        Me.nudSpanColor.Size = New System.Drawing.Size(65, 23)
+        Me.nudSpanColor.TabIndex = 9
+        Me.nudSpanColor.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label9
         '
@@ -288,7 +288,7 @@ Partial Class Form1
         '
         'TabPage3
         '
-        Me.TabPage3.Controls.Add(Me.lstJpgQuality)
+        Me.TabPage3.Controls.Add(Me.nudJpgQuality)
         Me.TabPage3.Controls.Add(Me.GroupBox1)
         Me.TabPage3.Controls.Add(Me.chkClearListAfterDo)
         Me.TabPage3.Controls.Add(Me.Label8)
@@ -306,15 +306,15 @@ Partial Class Form1
         Me.TabPage3.Text = "出力形式設定"
         Me.TabPage3.UseVisualStyleBackColor = True
         '
-        'lstJpgQuality
+        'nudJpgQuality
         '
-        Me.lstJpgQuality.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.lstJpgQuality.Location = New System.Drawing.Point(402, 19)
-        Me.lstJpgQuality.Name = "lstJpgQuality"
-        Me.lstJpgQuality.Size = New System.Drawing.Size(74, 22)
-        Me.lstJpgQuality.TabIndex = 13
-        Me.lstJpgQuality.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.ToolTip1.SetToolTip(Me.lstJpgQuality, "保存する際のJpg画像の品質を指定します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "値が少ないほど荒い画像になります。")
+        Me.nudJpgQuality.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.nudJpgQuality.Location = New System.Drawing.Point(402, 19)
+        Me.nudJpgQuality.Name = "nudJpgQuality"
+        Me.nudJpgQuality.Size = New System.Drawing.Size(74, 22)
+        Me.nudJpgQuality.TabIndex = 13
+        Me.nudJpgQuality.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.ToolTip1.SetToolTip(Me.nudJpgQuality, "保存する際のJpg画像の品質を指定します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "値が少ないほど荒い画像になります。")
         '
         'GroupBox1
         '
@@ -757,12 +757,12 @@ Partial Class Form1
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabControl1.ResumeLayout(False)
         Me.TabPage1.ResumeLayout(False)
-        CType(Me.ListBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudSpanColor, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPage2.ResumeLayout(False)
         Me.TabPage2.PerformLayout()
         Me.TabPage3.ResumeLayout(False)
         Me.TabPage3.PerformLayout()
-        CType(Me.lstJpgQuality, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudJpgQuality, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox1.ResumeLayout(False)
         Me.GroupBox1.PerformLayout()
         Me.TabPage4.ResumeLayout(False)
@@ -836,8 +836,8 @@ Partial Class Form1
     Friend WithEvents 昇順ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 降順ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 数値順ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ListBox1 As System.Windows.Forms.NumericUpDown
-    Friend WithEvents lstJpgQuality As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudSpanColor As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudJpgQuality As System.Windows.Forms.NumericUpDown
     Friend WithEvents btnFolder_search_Stop_Flg As System.Windows.Forms.Button
     Friend WithEvents lblFolder_search_Stop_Flg As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.Panel

@@ -281,11 +281,11 @@ L_END:
 
         Thumbnail_Image_Defalt(True)
 
-        Me.ListBox1.Minimum = 1
-        Me.ListBox1.Maximum = 255
+        Me.nudSpanColor.Minimum = 1
+        Me.nudSpanColor.Maximum = 255
 
-        Me.lstJpgQuality.Minimum = 1
-        Me.lstJpgQuality.Maximum = 100
+        Me.nudJpgQuality.Minimum = 1
+        Me.nudJpgQuality.Maximum = 100
 
         Call ModuleForm1_Support1.Data_Hyozi_Set_Sub()
 
@@ -317,14 +317,14 @@ L_END:
         Form2.Show()
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles ListBox1.ValueChanged
+    Private Sub nudSpanColor_ValueChanged(sender As Object, e As System.EventArgs) Handles nudSpanColor.ValueChanged
 
         If Openning_Flg Then
             Exit Sub
         End If
 
-        ' ListBox1 is a NumericUpDown whose range is set to 1 to 255 in Load.
-        span_color = CInt(Me.ListBox1.Value)
+        ' nudSpanColor's range is set to 1 to 255 in Load.
+        span_color = CInt(Me.nudSpanColor.Value)
         Me.Label3.Text = ModuleForm1_Support1.Label3_Text_Str_Sub
         Call Thumbnail_Image_Defalt(False)
     End Sub
@@ -639,12 +639,12 @@ L_END:
     End Sub
 #End Region
 
-    Private Sub lstJpgQuality_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstJpgQuality.ValueChanged
+    Private Sub nudJpgQuality_ValueChanged(sender As Object, e As EventArgs) Handles nudJpgQuality.ValueChanged
         If Openning_Flg Then
             Exit Sub
         End If
 
-        Jpg_Quality_Flg = CInt(Me.lstJpgQuality.Value)
+        Jpg_Quality_Flg = CInt(Me.nudJpgQuality.Value)
         Me.Label8.Text = "Jpg画像の保存品質" & System.Environment.NewLine & "現在：" & Jpg_Quality_Flg.ToString
 
     End Sub

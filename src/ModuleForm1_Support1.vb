@@ -308,35 +308,35 @@ L1:
         Return Nothing
 
     End Function
-    Public Sub ListBox1_Visible_Control()
+    Public Sub nudSpanColor_Visible_Control()
         '画像の色を変える処理で使用する設定の表示
         If Mono_Runtime_Flg = True Then
             Form1.Label9.Text = "変換設定:" & Color_Henkan_Flg_Str_Sub(Color_Henkan_Flg)
         Else
             Form1.Label9.Text = "現在の画像変換方法設定" & Environment.NewLine & "・" & Color_Henkan_Flg_Str_Sub(Color_Henkan_Flg)
         End If
-        'ListBox1表示コントロール
+        'nudSpanColor表示コントロール
         Form1.Label3.Text = Label3_Text_Str_Sub()
         ' Modes are grouped by hundreds digit; for example 305 \ 100 = 3 hides the amount control.
         ' In the 400 and 500 ranges the listed codes decide, and any other code shows it.
         If Color_Henkan_Flg \ 100 = 0 Or Color_Henkan_Flg \ 100 = 3 Then
-            Form1.ListBox1.Visible = False
+            Form1.nudSpanColor.Visible = False
             Form1.Label3.Visible = False
         ElseIf Color_Henkan_Flg \ 100 = 1 Or Color_Henkan_Flg \ 100 = 2 Then
-            Form1.ListBox1.Visible = True
+            Form1.nudSpanColor.Visible = True
             Form1.Label3.Visible = True
         Else
             If Color_Henkan_Flg = 400 Or Color_Henkan_Flg = 403 Or Color_Henkan_Flg = 404 Or Color_Henkan_Flg = 405 Or Color_Henkan_Flg = 408 Or Color_Henkan_Flg = 502 Or Color_Henkan_Flg = 503 Then
-                Form1.ListBox1.Visible = False
+                Form1.nudSpanColor.Visible = False
                 Form1.Label3.Visible = False
             ElseIf Color_Henkan_Flg = 401 Or Color_Henkan_Flg = 402 Or Color_Henkan_Flg = 406 Or Color_Henkan_Flg = 407 Or Color_Henkan_Flg = 409 Then
-                Form1.ListBox1.Visible = True
+                Form1.nudSpanColor.Visible = True
                 Form1.Label3.Visible = True
             ElseIf Color_Henkan_Flg = 500 Or Color_Henkan_Flg = 501 Then
-                Form1.ListBox1.Visible = True
+                Form1.nudSpanColor.Visible = True
                 Form1.Label3.Visible = True
             Else
-                Form1.ListBox1.Visible = True
+                Form1.nudSpanColor.Visible = True
                 Form1.Label3.Visible = True
             End If
         End If
@@ -348,9 +348,9 @@ L1:
             If span_color < 1 Or span_color > 255 Then
                 span_color = 30
             End If
-            .ListBox1.Value = span_color
+            .nudSpanColor.Value = span_color
             .Label3.Text = Label3_Text_Str_Sub()
-            ListBox1_Visible_Control()
+            nudSpanColor_Visible_Control()
             .chkOutputPath.Checked = OutputPath_Flg
             .txtOutputPath.Enabled = Not OutputPath_Flg
             .btnOutputPath.Enabled = Not OutputPath_Flg
@@ -376,7 +376,7 @@ L1:
                     SelectedButton.Enabled = extension_cnt = 0 Or extension_cnt = 3
                 Next
 
-                .lstJpgQuality.Enabled = False
+                .nudJpgQuality.Enabled = False
                 .Label8.Enabled = False
             Else
                 ' Valid values here have a hundreds digit of 0 or 1 and low digits of 0 to 3.
@@ -408,7 +408,7 @@ L1:
             If Jpg_Quality_Flg < 1 Or Jpg_Quality_Flg > 100 Then
                 Jpg_Quality_Flg = 85
             End If
-            .lstJpgQuality.Value = Jpg_Quality_Flg
+            .nudJpgQuality.Value = Jpg_Quality_Flg
             .Label8.Text = "Jpg画像の保存品質" & Environment.NewLine & "現在：" & Jpg_Quality_Flg.ToString
 
             .chkCloseSoft.Checked = CloseSoft_Flg
@@ -430,7 +430,7 @@ L1:
         End With
     End Sub
     ''' <summary>
-    ''' Besides returning the caption, this toggles PictureBox2 and Label1 and sets the ListBox1
+    ''' Besides returning the caption, this toggles PictureBox2 and Label1 and sets the nudSpanColor
     ''' color, so calling it changes the form. In modes 500 and 501 the value is the long-side size
     ''' of the output instead of an amount.
     ''' </summary>
@@ -439,12 +439,12 @@ L1:
             'フラグによってlabel3を変更する
             Form1.PictureBox2.Visible = False
             Form1.Label1.Visible = False
-            Form1.ListBox1.BackColor = Color.PaleTurquoise
+            Form1.nudSpanColor.BackColor = Color.PaleTurquoise
             Return "作成する長辺のサイズ"
         Else
             Form1.PictureBox2.Visible = True
             Form1.Label1.Visible = True
-            Form1.ListBox1.BackColor = Color.White
+            Form1.nudSpanColor.BackColor = Color.White
             Return "変化させる量"
         End If
     End Function

@@ -77,7 +77,7 @@ Public Class ListTests
         Assert.Equal(thumb.Width \ 4, thumb.Height)
         Assert.Equal(Color.FromArgb(130, 70, 70), CType(F1.PictureBox2.Image, Bitmap).GetPixel(10, 10))
 
-        F1.ListBox1.Value = 60
+        F1.nudSpanColor.Value = 60
         Assert.Equal(60, span_color)
         Assert.Equal(Color.FromArgb(160, 40, 40), CType(F1.PictureBox2.Image, Bitmap).GetPixel(10, 10))
     End Sub

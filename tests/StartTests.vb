@@ -10,7 +10,7 @@ Public Class StartTests
         Assert.Equal("gazou_syashin_no_iro_wo_iziru_soft_2011_12_26", GetIni("TageSP", "ini_Ninsikiyou_Data", "", IniPath))
         Assert.StartsWith("画像・写真の色をいじるソフト ", F1.Text)
 
-        F1.ListBox1.Value = 77
+        F1.nudSpanColor.Value = 77
         F1.txtMatubiStr.Text = ""
         F1.終了ToolStripMenuItem.PerformClick()
         Assert.Equal("77", GetIni("Data", "span_color", "", IniPath))
@@ -18,7 +18,7 @@ Public Class StartTests
         span_color = 30
         Restart()
         Assert.Equal(77, span_color)
-        Assert.Equal(77D, F1.ListBox1.Value)
+        Assert.Equal(77D, F1.nudSpanColor.Value)
         ' an emptied suffix stays empty, not the default "0"
         Assert.Equal("", MatubiStr)
         Assert.Equal("", F1.txtMatubiStr.Text)
