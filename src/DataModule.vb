@@ -257,12 +257,12 @@ ErrorHandler:
         border_Color_R = Color.SteelBlue.R
         border_Color_G = Color.SteelBlue.G
         border_Color_B = Color.SteelBlue.B
-        Jpg_Quality_Flg = CInt(85)
+        Jpg_Quality_Flg = 85
         CloseSoft_Flg = False
         ClearListAfterDo_Flg = True
-        SyoriHousiki_Flg = CByte(0)
+        SyoriHousiki_Flg = 0
 
-        Convert_txt_Font = New Font("ＭＳ ゴシック", 4, FontStyle.Bold Or FontStyle.Bold)
+        Convert_txt_Font = New Font("ＭＳ ゴシック", 4, FontStyle.Bold)
         ' Saving the defaults straight away means the next load finds every key.
         GoTo SaveIni
     End Sub

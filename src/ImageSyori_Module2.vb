@@ -73,7 +73,7 @@ mp2:
             Next 'Y
             ' ProgressBar1.Maximum must cover both passes. A width of 200 gives 1 to 100 here and
             ' 100 to 199 in the second pass, and a value above Maximum throws.
-            If ProgressBar_Flg = True Then Form処理進行表示.ProgressBar1.Value = CInt(x \ 2 + 1)
+            If ProgressBar_Flg = True Then Form処理進行表示.ProgressBar1.Value = x \ 2 + 1
         Next 'X
 
         For x = 0 To bm.Width - 1
@@ -114,7 +114,7 @@ mp4:
                 End If
                 System.Windows.Forms.Application.DoEvents()
             Next 'y
-            If ProgressBar_Flg = True Then Form処理進行表示.ProgressBar1.Value = CInt(x \ 2 + bm.Width \ 2)
+            If ProgressBar_Flg = True Then Form処理進行表示.ProgressBar1.Value = x \ 2 + bm.Width \ 2
         Next 'X
         '同時に発色したレイヤーを重ね合わせ
         Dim g1 As Graphics = Graphics.FromImage(bm1)

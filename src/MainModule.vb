@@ -135,8 +135,6 @@ Module MainModule
                 Gazou_bm = wk.Clone(New Rectangle(0, 0,
                                           wk.Width, wk.Height),
                                           PixelFormat.Format24bppRgb)
-
-                wk.Dispose()
             End Using
 
         End If
@@ -743,7 +741,7 @@ Thumbnail_Image_Defalt_Err:
 
         Dim Wk_span_color As Integer =
                 (bm.Width + bm.Height) \
-                    ((256 - span_color)) + 1
+                    (256 - span_color) + 1
 
         ' Keeps Step from being zero or negative.
         If Wk_span_color <= 0 Then Wk_span_color = 10
@@ -960,10 +958,6 @@ Gazou_Bokashi_Syori_Exit:
 
             ' Cloned because wk_bm is disposed when the Using block ends.
             img = CType(wk_bm.Clone, Bitmap)
-
-            If wk_bm IsNot Nothing Then
-                wk_bm.Dispose()
-            End If
 
         End Using
 
