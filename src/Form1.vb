@@ -69,8 +69,7 @@ L_Gazou_Main_Syori_Sub:
 
         '変換処理開始と同時に、処理をキャンセルさせるフラグをOFFにする。
 
-        Dim tmp_Message As String = "画像の変換処理を開始します。" & Environment.NewLine & "よろしいですね？"
-        If MessageBox.Show(tmp_Message,
+        If MessageBox.Show("画像の変換処理を開始します。" & Environment.NewLine & "よろしいですね？",
                             "開始の確認",
                             MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub

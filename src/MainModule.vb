@@ -645,14 +645,8 @@ Gazou_Main_Syori_Err:
             Dim wk_img As Image
             wk_img = Image.FromFile(Image_FilePath)
 
-            Dim wk_Width As Integer
-            Dim wk_Height As Integer
-
-            wk_Width = Form1.PictureBox1.Width
-            wk_Height = Form1.PictureBox1.Height
-
             Dim Wk_Thumb As Image
-            Wk_Thumb = make_thumbnail_image_get(wk_img, wk_Width, wk_Height)
+            Wk_Thumb = make_thumbnail_image_get(wk_img, Form1.PictureBox1.Width, Form1.PictureBox1.Height)
 
             Form1.PictureBox1.Image = Wk_Thumb
 
