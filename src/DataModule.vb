@@ -121,8 +121,8 @@ Module DataModule
             GetPrivateProfileString(ApName, KeyName, Defaults, sz, sz.Length, Filename)
             ' The test is >= 0, so a key stored with an empty value reads back as "". For
             ' example, an empty MatubiStr loads as "", not as "0".
-            If sz.IndexOf(Convert.ToChar(0)) >= 0 Then
-                Return sz.Substring(0, sz.IndexOf(Convert.ToChar(0)))
+            If sz.IndexOf(ControlChars.NullChar) >= 0 Then
+                Return sz.Substring(0, sz.IndexOf(ControlChars.NullChar))
             End If
         Catch ex As Exception
 

@@ -610,7 +610,7 @@ L_END:
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' A file is loaded only if its marker key in section TageSP matches the expected
                 ' identifier. Any other INI file is rejected with a warning.
-                If GetIni("TageSP", "ini_Ninsikiyou_Data", CStr(0), .FileName) = "gazou_syashin_no_iro_wo_iziru_soft_2011_12_26" Then
+                If GetIni("TageSP", "ini_Ninsikiyou_Data", "0", .FileName) = ini_Ninsikiyou_Data Then
                     ' Openning_Flg is raised while the loaded values are pushed into the controls,
                     ' so their change handlers do not fire back.
                     Openning_Flg = True

@@ -26,7 +26,7 @@ Public Class StartTests
 
     ''' <summary>The steps iniFile_Output_Load takes once a file is chosen.</summary>
     Private Function LoadAsTheButtonDoes(file As String) As Boolean
-        If GetIni("TageSP", "ini_Ninsikiyou_Data", CStr(0), file) <> ini_Ninsikiyou_Data Then Return False
+        If GetIni("TageSP", "ini_Ninsikiyou_Data", "0", file) <> ini_Ninsikiyou_Data Then Return False
         INI_Save_Load(False, file)
         Data_Hyozi_Set_Sub()
         Return True
